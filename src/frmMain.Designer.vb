@@ -1,0 +1,64 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ssStandard As System.Windows.Forms.StatusStrip
+    Friend WithEvents msStandard As System.Windows.Forms.MenuStrip
+    Friend WithEvents tsmiFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiHelpHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiHelpAbout As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiFileClose As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiView As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiViewNotifyIcon As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiTool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pnlControls As System.Windows.Forms.Panel
+    Friend WithEvents btnClose As System.Windows.Forms.Button
+    Friend WithEvents niStandard As System.Windows.Forms.NotifyIcon
+    Friend WithEvents tsmiViewHideMinimized As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pnlTab As System.Windows.Forms.Panel
+    Friend WithEvents tsmiFileStart As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiFileStop As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tss00 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmiToolSettings As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiViewTopMost As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents timStandard As System.Windows.Forms.Timer
+    Friend WithEvents tsmiFileSettings As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiFileSettingsImport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiFileSettingsExport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tss01 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnApply As System.Windows.Forms.Button
+    Friend WithEvents btnTestReceiveMail As System.Windows.Forms.Button
+    Friend WithEvents cmsNotifyIcon As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cmsiStart As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsiStop As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsiClose As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsslMain As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tsslStartDateTime As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tsslRemainTime As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents timRemain As System.Windows.Forms.Timer
+    Friend WithEvents tabpReceiveBox As System.Windows.Forms.TabPage
+    Friend WithEvents scReceiveBox As System.Windows.Forms.SplitContainer
+    Friend WithEvents txtReceiveBoxPreview As System.Windows.Forms.TextBox
+    Friend WithEvents lstvReceiveBox As System.Windows.Forms.ListView
+    Friend WithEvents colhReceiveBoxFrom As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colhReceiveBoxSubject As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colhReceiveBoxDate As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colhReceiveBoxSize As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colhReceiveBoxStatus As System.Windows.Forms.ColumnHeader
+    Friend WithEvents tabpDeleteBox As System.Windows.Forms.TabPage
+    Friend WithEvents scDeleteBox As System.Windows.Forms.SplitContainer
+    Friend WithEvents lstvDeleteBox As System.Windows.Forms.ListView
+    Friend WithEvents colhDeleteBoxStatus As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colhDeleteBoxFrom As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colhDeleteBoxSubject As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colhDeleteBoxDate As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colhDeleteBoxSize As System.Windows.Forms.ColumnHeader
+    Friend WithEvents txtDeleteBoxPreview As System.Windows.Forms.TextBox
+    Friend WithEvents tabMain As System.Windows.Forms.TabControl
+    Friend WithEvents tabpSettings As System.Windows.Forms.TabPage
+    Friend WithEvents tabSettings As System.Windows.Forms.TabControl
+    Friend WithEvents tabpReceive As System.Windows.Forms.TabPage
+    Friend WithEvents lblReceiveIntervalUnit As System.Windows.Forms.Label
+    Friend WithEvents lblReceiveSizeMaxUnit As System.Windows.Forms.Label
+
+End Class
