@@ -2,8 +2,8 @@ Imports System.IO
 Imports System.Xml.XPath
 Imports System.Security.Cryptography
 Imports Ionic.Zip
-Imports mivarex
-Imports mivarex.mivarexlib_lm
+Imports macroya
+Imports macroya.macroyalib_lm
 
 
 Partial Public Class frmMain

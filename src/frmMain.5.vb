@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Text
-Imports mivarex.mivarexlib
-Imports mivarex.mivarexlib_mail
+Imports macroya.macroyalib
+Imports macroya.macroyalib_mail
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
