@@ -617,4 +617,214 @@ Partial Public Class frmMain
         End With
     End Sub
 
+    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.Text = cmnSoftwareName
+        Me.Icon = My.Resources.FTMail
+        niStandard.Icon = My.Resources.ni_pause
+        With My.Settings
+            tsmiViewNotifyIcon.Checked = .blnViewNotifyIcon
+            niStandard.Visible = .blnViewNotifyIcon
+            tsmiViewTopMost.Checked = .blnViewTopMost
+            Me.TopMost = .blnViewTopMost
+            tsmiViewHideMinimized.Checked = .blnViewHideMinimized
+            Me.Location = New Point(.intFormLeft, .intFormTop)
+            Me.WindowState = .intWindowState
+            If .blnLaunchMinimized Then Me.WindowState = FormWindowState.Minimized
+        End With
+
+        ' The licence is checked once at start. Unless it answers registered, the free edition runs.
+        cmn_lm_result = fenmActivation_lm(cmn_lm_path, cmn_lm_dev_id, cmn_lm_sw_id, cmn_lm_sw_name, cmn_lm_md5, _lmResult.lm_Unknown, _
+                                          cmn_lm_trial, cmn_lm_term, _lmResult_noRegist.noRegist_regist, False, False, True, True, False)
+        pRefreshSettings()
+
+        cmnMailDir = My.Settings.strMailDir
+        If cmnMailDir = "" Then
+            cmnMailDir = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Mail"
+        End If
+        cmnMailReceiveDir = cmnMailDir & "\Receive"
+        cmnMailDeleteDir = cmnMailDir & "\Delete"
+        cmnMailSendDir = cmnMailDir & "\Send"
+        For Each strDir As String In New String() {cmnMailReceiveDir, cmnMailDeleteDir, cmnMailSendDir}
+            Directory.CreateDirectory(strDir)
+        Next
+        pListViewAddMaiilItemFromFile(lstvReceiveBox, cmnMailReceiveDir)
+        pListViewAddMaiilItemFromFile(lstvDeleteBox, cmnMailDeleteDir)
+        pListViewAddMaiilItemFromFile(lstvSendBox, cmnMailSendDir)
+        pLogFilenameRefleshed()
+
+        If chkStartByLaunch.Checked Then
+            tsmiFileStart_Click(tsmiFileStart, e)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 保存されている設定をコントロールに表示します。フリー版では固定値が再び適用されます。
+    ''' </summary>
+    Private Sub pRefreshSettings()
+        pSettingsToControls()
+        If cmn_lm_result <> _lmResult.lm_Registered Then
+            pSetFreeVersion()
+        End If
+    End Sub
+
+    Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        If chkAbortPassword.Checked Then
+            Dim strPassword As String = InputBox("終了するにはパスワードを入力してください。", cmnSoftwareName)
+            If strPassword <> My.Settings.strAbortPassword Then
+                e.Cancel = True
+                Exit Sub
+            End If
+        End If
+
+        ' A minimized window is saved in the state it had before, so the next start is not minimized.
+        If Me.WindowState = FormWindowState.Minimized Then
+            My.Settings.intWindowState = cmnWindowStateBeforeMinimized
+        Else
+            My.Settings.intWindowState = Me.WindowState
+        End If
+        If Me.WindowState = FormWindowState.Normal Then
+            My.Settings.intFormTop = Me.Top
+            My.Settings.intFormLeft = Me.Left
+        End If
+        My.Settings.Save()
+        niStandard.Visible = False
+    End Sub
+    Private Sub tsmiFileClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiFileClose.Click, btnClose.Click, cmsiClose.Click
+        Me.Close()
+    End Sub
+
+    Private Sub tsmiFileStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiFileStart.Click, tsbtnStart.Click, cmsiStart.Click
+        If fblnCheckSettings() = False Then
+            Exit Sub
+        End If
+
+        cmnAbort = False
+        pControlsEnabled(False)
+        cmnStartTime = Now
+        pWriteStatusLabel(tsslStartDateTime, "開始：" & cmnStartTime.ToString("yyyy/MM/dd HH:mm:ss"))
+        timStandard.Interval = CInt(nudReceiveInterval.Value) * 1000
+        timStandard.Start()
+        timRemain.Start()
+        niStandard.Icon = My.Resources.ni_play
+        pOutputLog("定期受信を開始しました。", cmnLogFilename, cmnLogLineCount, False)
+    End Sub
+    Private Sub tsmiFileStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiFileStop.Click, tsbtnStop.Click, cmsiStop.Click
+        ' A running receive stops after its current mail.
+        cmnAbort = True
+        timStandard.Stop()
+        timRemain.Stop()
+        pControlsEnabled(True)
+        niStandard.Icon = My.Resources.ni_pause
+        pWriteStatusLabel(tsslStartDateTime, "")
+        pWriteStatusLabel(tsslRemainTime, "")
+        pOutputLog("定期受信を停止しました。", cmnLogFilename, cmnLogLineCount, False)
+    End Sub
+    Private Sub timStandard_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timStandard.Tick
+        ' A tick that comes while a receive is still busy is skipped.
+        If cmnBusy_Mail = True Then
+            Exit Sub
+        End If
+
+        cmnBusy_Timer = True
+        btnTestReceiveMail_Click(btnTestReceiveMail, e)
+        cmnBusy_Timer = False
+    End Sub
+    Private Sub timRemain_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timRemain.Tick
+        Dim lngInterval As Long = CLng(nudReceiveInterval.Value)
+        Dim lngRemain As Long = lngInterval - CLng(Math.Floor((Now - cmnStartTime).TotalSeconds)) Mod lngInterval
+        pWriteStatusLabel(tsslRemainTime, "次回受信まで：" & lngRemain & " 秒")
+    End Sub
+
+    Private Sub tsmiViewNotifyIcon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiViewNotifyIcon.Click
+        niStandard.Visible = tsmiViewNotifyIcon.Checked
+        My.Settings.blnViewNotifyIcon = tsmiViewNotifyIcon.Checked
+    End Sub
+    Private Sub tsmiViewTopMost_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiViewTopMost.Click
+        Me.TopMost = tsmiViewTopMost.Checked
+        My.Settings.blnViewTopMost = tsmiViewTopMost.Checked
+    End Sub
+    Private Sub tsmiViewHideMinimized_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiViewHideMinimized.Click
+        My.Settings.blnViewHideMinimized = tsmiViewHideMinimized.Checked
+    End Sub
+    Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+        If Me.WindowState = FormWindowState.Minimized Then
+            If tsmiViewHideMinimized.Checked Then
+                Me.Hide()
+            End If
+        Else
+            cmnWindowStateBeforeMinimized = Me.WindowState
+        End If
+    End Sub
+    Private Sub niStandard_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles niStandard.DoubleClick
+        Me.Show()
+        Me.WindowState = cmnWindowStateBeforeMinimized
+        Me.Activate()
+    End Sub
+
+    Private Sub tsmiFileSettingsExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiFileSettingsExport.Click
+        Try
+            Using dlgSave As New SaveFileDialog
+                dlgSave.Filter = "設定ファイル (*.xml)|*.xml"
+                dlgSave.FileName = "FTMail.xml"
+                If dlgSave.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                    File.WriteAllText(dlgSave.FileName, fstrGetSettingsXml(), System.Text.Encoding.UTF8)
+                End If
+            End Using
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, cmnSoftwareName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+    Private Sub tsmiFileSettingsImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiFileSettingsImport.Click
+        Try
+            Using dlgOpen As New OpenFileDialog
+                dlgOpen.Filter = "設定ファイル (*.xml)|*.xml"
+                If dlgOpen.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                    pSetSettingsXml(File.ReadAllText(dlgOpen.FileName))
+                End If
+            End Using
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, cmnSoftwareName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' My.Settings の全ての値を XML で返します。
+    ''' </summary>
+    Private Function fstrGetSettingsXml() As String
+        Dim xmlSettings As XElement = <settings/>
+        For Each prop As System.Configuration.SettingsProperty In My.Settings.Properties
+            xmlSettings.Add(New XElement(prop.Name, My.Settings(prop.Name)))
+        Next
+        Return xmlSettings.ToString
+    End Function
+
+    ''' <summary>
+    ''' XML の値を My.Settings に設定して保存し、コントロールに表示します。
+    ''' </summary>
+    Private Sub pSetSettingsXml(ByVal strXml As String)
+        Dim navSettings As XPathNavigator = New XPathDocument(New StringReader(strXml)).CreateNavigator
+        For Each navItem As XPathNavigator In navSettings.Select("/settings/*")
+            Dim prop As System.Configuration.SettingsProperty = My.Settings.Properties(navItem.Name)
+            If prop IsNot Nothing Then
+                My.Settings(navItem.Name) = Convert.ChangeType(navItem.Value, prop.PropertyType)
+            End If
+        Next
+        My.Settings.Save()
+        pRefreshSettings()
+    End Sub
+
+    ''' <summary>
+    ''' ファイルを一時フォルダの1つの ZIP ファイルに圧縮し、そのパスを返します。
+    ''' </summary>
+    Private Function fstrCompactFiles(ByVal strFiles() As String) As String
+        Dim strZipDir As String = Path.Combine(Path.GetTempPath, Path.GetRandomFileName)
+        Directory.CreateDirectory(strZipDir)
+        Dim strZipFile As String = Path.Combine(strZipDir, "FTMail.zip")
+        Using zip As New ZipFile(System.Text.Encoding.UTF8)
+            zip.AddFiles(strFiles)
+            zip.Save(strZipFile)
+        End Using
+        Return strZipFile
+    End Function
+
 End Class

@@ -548,4 +548,175 @@ Partial Public Class frmMain
 
 #End Region
 
+#Region " 設定 "
+
+    ''' <summary>
+    ''' My.Settings の値をコントロールに表示します。
+    ''' </summary>
+    Private Sub pSettingsToControls()
+        With My.Settings
+            txtPopServer.Text = .strPopServer
+            txtPopPort.Text = .intPopPort
+            txtPopAccount.Text = .strPopAccount
+            txtPopPassword.Text = .strPopPassword
+            nudReceiveInterval.Value = .intReceiveInterval
+            chkReceiveSizeMax.Checked = .blnReceiveSizeMax
+            nudReceiveSizeMax.Value = .intReceiveSizeMax
+            chkReceiveRemain.Checked = .blnReceiveRemain
+            chkReceiveRemainDays.Checked = .blnReceiveRemainDays
+            nudReceiveRemainDays.Value = .intReceiveRemainDays
+            chkReceiveDeleteCompleteItem.Checked = .blnReceiveDeleteCompleteItem
+
+            txtSmtpServer.Text = .strSmtpServer
+            txtSmtpPort.Text = .intSmtpPort
+            txtSendFrom.Text = .strSendFrom
+            txtSendTitle.Text = .strSendTitle
+            txtSendSign.Text = .strSendSign
+
+            chkAttachedLimitSizeAll.Checked = .blnAttachedLimitSizeAll
+            nudAttachedLimitSizeAll.Value = .intAttachedLimitSizeAll
+            chkAttachedLimitSize.Checked = .blnAttachedLimitSize
+            nudAttachedLimitSize.Value = .intAttachedLimitSize
+            radAttachedLimitOverList.Checked = (.enmAttachedLimitOverEvent = _AttachedLimitOverEvent.SendList)
+            radAttachedLimitOverSeparate.Checked = (.enmAttachedLimitOverEvent = _AttachedLimitOverEvent.SendSeparate)
+            chkAttachedLimitOverListCount.Checked = .blnAttachedLimitOverListCount
+            nudAttachedLimitOverListCount.Value = .lngAttachedLimitOverListCount
+            nudAttachedLimitOverSeparateCount.Value = .intAttachedLimitOverSeparateCount
+            chkAttachedCompact.Checked = .blnAttachedCompact
+            radAttachedCompactAlways.Checked = (.enmAttachedCompactCondition = _AttachedCompactCondition.Always)
+            radAttachedCompactByFileSize.Checked = (.enmAttachedCompactCondition = _AttachedCompactCondition.OverFileSize)
+            radAttachedCompactByFileCount.Checked = (.enmAttachedCompactCondition = _AttachedCompactCondition.OverFileCount)
+            nudAttachedLimitCount.Value = .intAttachedLimitCount
+
+            lstSearchFolder.Items.Clear()
+            lstSearchFolder.Items.AddRange(.strSearchFolder.Split(New String() {cmnSplitter}, StringSplitOptions.RemoveEmptyEntries))
+            chkSearchFolderDeleteOverlap.Checked = .blnSearchFolderDeleteOverlap
+
+            chkAllowListEnabled.Checked = .blnAllowListEnabled
+            lstAllowList.Items.Clear()
+            lstAllowList.Items.AddRange(.strAllowList.Split(New String() {cmnSplitter}, StringSplitOptions.RemoveEmptyEntries))
+            chkAllowListDeleteOverlap.Checked = .blnAllowListDeleteOverlap
+
+            chkRegistStartup.Checked = .blnRegistStartup
+            chkStartByLaunch.Checked = .blnStartByLaunch
+            chkLaunchMinimized.Checked = .blnLaunchMinimized
+            chkSendSettingsByMail.Checked = .blnSendSettingsByMail
+            chkChangeSettingsByMail.Checked = .blnChangeSettingsByMail
+            chkAbortPassword.Checked = .blnAbortPassword
+            txtAbortPassword.Text = .strAbortPassword
+            txtAbortPasswordVerify.Text = .strAbortPassword
+            chkSaveLog.Checked = .blnSaveLog
+            txtLogDir.Text = .strLogDir
+        End With
+    End Sub
+
+    Private Sub btnApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApply.Click
+        If chkAbortPassword.Checked AndAlso txtAbortPassword.Text <> txtAbortPasswordVerify.Text Then
+            Dim strMessage As String = "パスワードと確認用のパスワードが一致しません。"
+            MessageBox.Show(strMessage, cmnSoftwareName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+
+        With My.Settings
+            .strPopServer = txtPopServer.Text
+            .intPopPort = Val(txtPopPort.Text)
+            .strPopAccount = txtPopAccount.Text
+            .strPopPassword = txtPopPassword.Text
+            .intReceiveInterval = nudReceiveInterval.Value
+            .blnReceiveSizeMax = chkReceiveSizeMax.Checked
+            .intReceiveSizeMax = nudReceiveSizeMax.Value
+            .blnReceiveRemain = chkReceiveRemain.Checked
+            .blnReceiveRemainDays = chkReceiveRemainDays.Checked
+            .intReceiveRemainDays = nudReceiveRemainDays.Value
+            .blnReceiveDeleteCompleteItem = chkReceiveDeleteCompleteItem.Checked
+
+            .strSmtpServer = txtSmtpServer.Text
+            .intSmtpPort = Val(txtSmtpPort.Text)
+            .strSendFrom = txtSendFrom.Text
+            .strSendTitle = txtSendTitle.Text
+            .strSendSign = txtSendSign.Text
+
+            .blnAttachedLimitSizeAll = chkAttachedLimitSizeAll.Checked
+            .intAttachedLimitSizeAll = nudAttachedLimitSizeAll.Value
+            .blnAttachedLimitSize = chkAttachedLimitSize.Checked
+            .intAttachedLimitSize = nudAttachedLimitSize.Value
+            If radAttachedLimitOverSeparate.Checked Then
+                .enmAttachedLimitOverEvent = _AttachedLimitOverEvent.SendSeparate
+            Else
+                .enmAttachedLimitOverEvent = _AttachedLimitOverEvent.SendList
+            End If
+            .blnAttachedLimitOverListCount = chkAttachedLimitOverListCount.Checked
+            .lngAttachedLimitOverListCount = nudAttachedLimitOverListCount.Value
+            .intAttachedLimitOverSeparateCount = nudAttachedLimitOverSeparateCount.Value
+            .blnAttachedCompact = chkAttachedCompact.Checked
+            If radAttachedCompactByFileSize.Checked Then
+                .enmAttachedCompactCondition = _AttachedCompactCondition.OverFileSize
+            ElseIf radAttachedCompactByFileCount.Checked Then
+                .enmAttachedCompactCondition = _AttachedCompactCondition.OverFileCount
+            Else
+                .enmAttachedCompactCondition = _AttachedCompactCondition.Always
+            End If
+            .intAttachedLimitCount = nudAttachedLimitCount.Value
+
+            .strSearchFolder = String.Join(cmnSplitter, lstSearchFolder.Items.Cast(Of String))
+            .blnSearchFolderDeleteOverlap = chkSearchFolderDeleteOverlap.Checked
+
+            .blnAllowListEnabled = chkAllowListEnabled.Checked
+            .strAllowList = String.Join(cmnSplitter, lstAllowList.Items.Cast(Of String))
+            .blnAllowListDeleteOverlap = chkAllowListDeleteOverlap.Checked
+
+            .blnRegistStartup = chkRegistStartup.Checked
+            .blnStartByLaunch = chkStartByLaunch.Checked
+            .blnLaunchMinimized = chkLaunchMinimized.Checked
+            .blnSendSettingsByMail = chkSendSettingsByMail.Checked
+            .blnChangeSettingsByMail = chkChangeSettingsByMail.Checked
+            .blnAbortPassword = chkAbortPassword.Checked
+            .strAbortPassword = txtAbortPassword.Text
+            .blnSaveLog = chkSaveLog.Checked
+            .strLogDir = txtLogDir.Text
+        End With
+        My.Settings.Save()
+
+        pLogFilenameRefleshed()
+    End Sub
+
+#End Region
+
+#Region " メールアイテム "
+
+    ''' <summary>
+    ''' フォルダのメールアイテムをリストビューに表示します。リストはフォルダの内容と一致します。
+    ''' </summary>
+    ''' <param name="lstv">表示するリストビュー</param>
+    ''' <param name="strDir">メールアイテムのフォルダ</param>
+    Private Sub pListViewAddMaiilItemFromFile(ByVal lstv As ListView, ByVal strDir As String)
+        lstv.BeginUpdate()
+        lstv.Items.Clear()
+        For Each strFile As String In IO.Directory.GetFiles(strDir, "*.txt").OrderBy(Function(strPath) strPath)
+            ' The file name is "yyyyMMdd-HHmmss_" and the ID.
+            Dim strName As String = IO.Path.GetFileNameWithoutExtension(strFile)
+            Dim datReceiveDate As Date = Date.ParseExact(strName.Substring(0, 15), "yyyyMMdd-HHmmss", Nothing)
+            Dim strText As String = IO.File.ReadAllText(strFile)
+
+            Dim lstvItem As New ListViewItem(fstrGetMailHeader(strText, "Status"))
+            lstvItem.SubItems.Add(fstrGetMailHeader(strText, "From").Trim("<"c, ">"c))
+            lstvItem.SubItems.Add(fstrGetMailHeader(strText, "Subject")).Tag = strText
+            lstvItem.SubItems.Add(datReceiveDate.ToString("yyyy/MM/dd HH:mm:ss")).Tag = strName.Substring(16)
+            lstvItem.SubItems.Add(fstrGetFileSize(strFile, _FileSizeUnit.Nothing, True, 1024)).Tag = strFile
+            lstv.Items.Add(lstvItem)
+        Next
+        lstv.EndUpdate()
+    End Sub
+
+    ''' <summary>
+    ''' メールアイテムのヘッダ(最初の空行まで)から値を取得します。なければ""が返されます。
+    ''' </summary>
+    Private Function fstrGetMailHeader(ByVal strText As String, ByVal strName As String) As String
+        Dim strHeader As String = strText.Split(New String() {vbCrLf & vbCrLf}, 2, StringSplitOptions.None)(0)
+        Return System.Text.RegularExpressions.Regex.Match(strHeader, "^" & strName & ": (.*?)\r?$", _
+                                                          System.Text.RegularExpressions.RegexOptions.Multiline).Groups(1).Value
+    End Function
+
+#End Region
+
 End Class
