@@ -167,7 +167,7 @@ Partial Public Class frmMain
             End If
         End If
         If Not blnLimitListCount Then
-            lngListCountMax = Math.Max(strFiles.Length, strOmitFiles.Length) + 1
+            lngListCountMax = Math.Max(Math.Max(strFiles.Length, strOmitFiles.Length), strOmitFilesNE.Length) + 1
         End If
 
         Dim strList As String = ""
@@ -382,6 +382,306 @@ Partial Public Class frmMain
         Else
             Return True
         End If
+
+    End Function
+
+    '/// メール受信処理 ----------
+
+    ''' <summary>
+    ''' 受信と送信に必要な設定を確認します。足りなければその項目を知らせて False を返します。
+    ''' </summary>
+    Private Function fblnCheckSettings() As Boolean
+
+        Dim lblItems() As Label = {lblPopServer, lblPopPort, lblPopAccount, lblSmtpServer, lblSmtpPort, lblSendFrom}
+        Dim txtItems() As TextBox = {txtPopServer, txtPopPort, txtPopAccount, txtSmtpServer, txtSmtpPort, txtSendFrom}
+
+        For intIndex As Integer = 0 To txtItems.Length - 1 Step 1
+            Dim blnPort As Boolean = txtItems(intIndex) Is txtPopPort OrElse txtItems(intIndex) Is txtSmtpPort
+            If txtItems(intIndex).Text.Trim = "" OrElse (blnPort AndAlso Not IsNumeric(txtItems(intIndex).Text)) Then
+                Dim strMessage As String = lblItems(intIndex).Text & " が正しく設定されていません。"
+                If cmnBusy_Timer = False Then
+                    MessageBox.Show(strMessage, cmnSoftwareName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                End If
+                pOutputLog(strMessage, cmnLogFilename, cmnLogLineCount, False)
+                Return False
+            End If
+        Next
+
+        Return True
+
+    End Function
+
+    Private Sub btnTestReceiveMail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTestReceiveMail.Click
+
+        If cmnBusy_Mail OrElse fblnCheckSettings() = False Then
+            Exit Sub
+        End If
+
+        cmnBusy_Mail = True
+        cmnAbort = False
+        niStandard.Icon = My.Resources.ni_busy
+        pWriteStatusLabel(tsslMain, "メール受信中")
+        pOutputLog("メールの受信を開始します。", cmnLogFilename, cmnLogLineCount, False)
+
+        Try
+            pReceiveMails()
+        Catch ex As Exception
+            Dim strMessage As String = "メールの受信に失敗しました。" & vbCrLf & vbCrLf & ex.Message
+            If cmnBusy_Timer = False Then
+                MessageBox.Show(strMessage, cmnSoftwareName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
+            pOutputLog(strMessage.Replace(vbCrLf & vbCrLf, vbCrLf), cmnLogFilename, cmnLogLineCount, False)
+        End Try
+
+        pOutputLog("メールの受信を終了しました。", cmnLogFilename, cmnLogLineCount, False)
+        pWriteStatusLabel(tsslMain, "")
+        cmnBusy_Mail = False
+
+        ' While a run goes on, the buttons stay as pControlsEnabled(False) left them.
+        If timStandard.Enabled Then
+            niStandard.Icon = My.Resources.ni_play
+        Else
+            niStandard.Icon = My.Resources.ni_pause
+            tsbtnStart.Enabled = True
+            tsbtnReceive.Enabled = True
+            tabMain_SelectedIndexChanged(tabMain, e)
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' POP3 でメールを受信し、新しいメールごとにアイテムを保存して要求に返信します。
+    ''' strPastItems には受信済みの UIDL と受信日時を、strDeleteItems には次の接続で削除する UIDL を保存します。
+    ''' </summary>
+    Private Sub pReceiveMails()
+
+        Dim dicPastItems As New Dictionary(Of String, DateTime)
+        For Each strItem As String In My.Settings.strPastItems.Split(New String() {cmnSplitter}, StringSplitOptions.RemoveEmptyEntries)
+            Dim strValues() As String = strItem.Split(" "c)
+            dicPastItems(strValues(0)) = DateTime.ParseExact(strValues(1), "yyyyMMddHHmmss", Nothing)
+        Next
+        Dim lstDeleteItems As New List(Of String)(My.Settings.strDeleteItems.Split(New String() {cmnSplitter}, StringSplitOptions.RemoveEmptyEntries))
+        Dim lstCompleteItems As New List(Of String)
+
+        Using pop As New MailKit.Net.Pop3.Pop3Client
+            Try
+                pop.Connect(txtPopServer.Text, CInt(txtPopPort.Text), MailKit.Security.SecureSocketOptions.Auto)
+                pop.Authenticate(txtPopAccount.Text, txtPopPassword.Text)
+
+                Dim strUids As IList(Of String) = pop.GetMessageUids()
+                ' UIDLs that are no longer on the server are forgotten.
+                For Each strUid As String In dicPastItems.Keys.ToArray
+                    If Not strUids.Contains(strUid) Then dicPastItems.Remove(strUid)
+                Next
+
+                For intIndex As Integer = 0 To strUids.Count - 1 Step 1
+                    If cmnAbort Then
+                        pOutputLog("受信を中断しました。", cmnLogFilename, cmnLogLineCount, False)
+                        Exit For
+                    End If
+                    Dim strUid As String = strUids(intIndex)
+
+                    ' A mail received before is not received again. It is deleted when it was
+                    ' answered at the last connection or, if so set, when it is older than N days.
+                    If dicPastItems.ContainsKey(strUid) Then
+                        If lstDeleteItems.Contains(strUid) OrElse _
+                            (chkReceiveRemainDays.Checked AndAlso dicPastItems(strUid).AddDays(nudReceiveRemainDays.Value) <= Now) Then
+                            pop.DeleteMessage(intIndex)
+                            dicPastItems.Remove(strUid)
+                        End If
+                        Continue For
+                    End If
+
+                    Dim intSize As Integer = pop.GetMessageSize(intIndex)
+                    If chkReceiveSizeMax.Checked AndAlso intSize > nudReceiveSizeMax.Value * 1024 Then
+                        pOutputLog("サイズの上限を超えるメールは受信しません。" & vbCrLf & "UIDL：" & strUid & vbCrLf & "サイズ：" & _
+                                   fstrGetFileSize(intSize, _FileSizeUnit.Nothing, True, 1024), cmnLogFilename, cmnLogLineCount, False)
+                        dicPastItems(strUid) = Now
+                        Continue For
+                    End If
+
+                    Dim blnAnswered As Boolean = fblnReceiveMail(pop.GetMessage(intIndex), intSize)
+                    If chkReceiveRemain.Checked Then
+                        dicPastItems(strUid) = Now
+                        If blnAnswered AndAlso chkReceiveDeleteCompleteItem.Checked Then lstCompleteItems.Add(strUid)
+                    Else
+                        pop.DeleteMessage(intIndex)
+                    End If
+                Next
+
+                pop.Disconnect(True)
+            Finally
+                My.Settings.strPastItems = String.Join(cmnSplitter, dicPastItems.Select(Function(kv) kv.Key & " " & kv.Value.ToString("yyyyMMddHHmmss")))
+                My.Settings.strDeleteItems = String.Join(cmnSplitter, lstCompleteItems.Concat(lstDeleteItems.Where(AddressOf dicPastItems.ContainsKey)))
+                My.Settings.Save()
+            End Try
+        End Using
+
+    End Sub
+
+    ''' <summary>
+    ''' 受信したメールをアイテムとして保存し、要求に返信します。返信したときは True を返します。
+    ''' </summary>
+    Private Function fblnReceiveMail(ByVal msg As MimeKit.MimeMessage, ByVal intSize As Integer) As Boolean
+
+        Dim strFrom As String = msg.From.Mailboxes.First.Address
+        Dim strSubject As String = If(msg.Subject, "")
+        Dim strBody As String = If(msg.TextBody, "")
+        Dim datRequest As DateTime = msg.Date.LocalDateTime
+        pOutputLog("メールを受信しました。" & vbCrLf & "差出人：" & strFrom & vbCrLf & "件名：" & strSubject, cmnLogFilename, cmnLogLineCount, False)
+
+        ' The subject names the request, case ignored.
+        Dim enmMailType As _MailType = _MailType.UNKNOWN
+        For Each enmType As _MailType In [Enum].GetValues(GetType(_MailType))
+            If String.Compare(enmType.ToString, strSubject.Trim, True) = 0 Then enmMailType = enmType
+        Next
+
+        Dim strSaveDir As String = cmnMailReceiveDir
+        Dim strStatus As String
+        Dim blnAnswered As Boolean = False
+        If Not fblnCheckMailAddress(strFrom) Then
+            strStatus = "拒否"
+            strSaveDir = cmnMailDeleteDir
+            pOutputLog("許可リストにない差出人のメールには返信しません。" & vbCrLf & "差出人：" & strFrom, cmnLogFilename, cmnLogLineCount, False)
+        ElseIf enmMailType = _MailType.UNKNOWN Then
+            strStatus = "不明"
+            pOutputLog("要求の種類が不明なメールには返信しません。" & vbCrLf & "件名：" & strSubject, cmnLogFilename, cmnLogLineCount, False)
+        ElseIf (enmMailType = _MailType.GET_SETTINGS AndAlso Not chkSendSettingsByMail.Checked) OrElse _
+               (enmMailType = _MailType.SET_SETTINGS AndAlso Not chkChangeSettingsByMail.Checked) Then
+            strStatus = "拒否"
+            pOutputLog("設定をメールで送受信することは許可されていません。" & vbCrLf & "件名：" & strSubject, cmnLogFilename, cmnLogLineCount, False)
+        Else
+            blnAnswered = fblnAnswerRequest(enmMailType, strFrom, strBody, datRequest)
+            strStatus = If(blnAnswered, "返信済", "返信失敗")
+        End If
+
+        Dim dat As DateTime = Now
+        Dim strMailId As String = fstrMakeMailId(strFrom, strSubject, intSize, dat)
+        Dim strText As String = ""
+        strText &= "Mail-Id: " & strMailId & vbCrLf
+        strText &= "From: <" & strFrom & ">" & vbCrLf
+        strText &= "Subject: " & strSubject & vbCrLf
+        strText &= "Date: " & fstrGetDateFormat(datRequest) & vbCrLf
+        strText &= "Message-ID: <" & msg.MessageId & ">" & vbCrLf
+        strText &= "Status: " & strStatus & vbCrLf
+        strText &= vbCrLf
+        strText &= strBody
+        File.WriteAllText(strSaveDir & "\" & dat.ToString("yyyyMMdd-HHmmss_") & strMailId & ".txt", strText, Encoding.UTF8)
+        If strSaveDir = cmnMailDeleteDir Then
+            pListViewAddMaiilItemFromFile(lstvDeleteBox, strSaveDir)
+        Else
+            pListViewAddMaiilItemFromFile(lstvReceiveBox, strSaveDir)
+        End If
+
+        Return blnAnswered
+
+    End Function
+
+    ''' <summary>
+    ''' 要求に返信します。添付ファイルはサイズの上限に従って一覧のみ、分割、圧縮されます。全て送信できたときは True を返します。
+    ''' </summary>
+    Private Function fblnAnswerRequest(ByVal enmMailType As _MailType, _
+                                       ByVal strTo As String, _
+                                       ByVal strBody As String, _
+                                       ByVal datRequest As DateTime) As Boolean
+
+        ' Each non-empty line of the body is one item: a keyword or a path.
+        Dim strItems() As String = strBody.Split(New String() {vbCrLf, vbLf}, StringSplitOptions.None) _
+                                          .Select(Function(strLine) strLine.Trim).Where(Function(strLine) strLine <> "").ToArray
+        Dim strDirs() As String = fstrGetSearchDirs(lstSearchFolder)
+        Dim lstFiles As New List(Of String)
+        Dim lstOmitFilesNE As New List(Of String)
+        Dim strResult As String = Nothing
+
+        Select Case enmMailType
+            Case _MailType.SEARCH_FILES
+                For Each strDir As String In strDirs
+                    For Each strFile As String In Directory.GetFiles(strDir, "*", SearchOption.AllDirectories)
+                        Dim strName As String = Path.GetFileName(strFile).ToLower
+                        If strItems.All(Function(strKeyword) strName.Contains(strKeyword.ToLower)) Then lstFiles.Add(strFile)
+                    Next
+                Next
+            Case _MailType.SEND_FILES
+                For Each strFile As String In strItems
+                    If File.Exists(strFile) Then lstFiles.Add(strFile) Else lstOmitFilesNE.Add(strFile)
+                Next
+            Case _MailType.GET_SETTINGS
+                strResult = fstrGetSettingsXml() & vbCrLf
+            Case _MailType.SET_SETTINGS
+                pSetSettingsXml(strBody)
+                strResult = "設定を変更しました。" & vbCrLf
+        End Select
+
+        ' Files over the per-file limit are listed, not attached.
+        Dim lstOmitFiles As New List(Of String)
+        If chkAttachedLimitSize.Checked Then
+            lstOmitFiles.AddRange(lstFiles.Where(Function(strFile) New FileInfo(strFile).Length > nudAttachedLimitSize.Value * 1024 * 1024))
+            lstFiles.RemoveAll(AddressOf lstOmitFiles.Contains)
+        End If
+
+        Dim lngLimitSizeAll As Long = nudAttachedLimitSizeAll.Value * 1024 * 1024
+        Dim strAttachFiles() As String = lstFiles.ToArray
+        Dim blnOverSizeAll As Boolean = chkAttachedLimitSizeAll.Checked AndAlso flngGetFileSizeAll(strAttachFiles) > lngLimitSizeAll
+        Dim blnCompact As Boolean = chkAttachedCompact.Checked AndAlso strAttachFiles.Length > 0 AndAlso _
+            (radAttachedCompactAlways.Checked OrElse _
+             (radAttachedCompactByFileSize.Checked AndAlso blnOverSizeAll) OrElse _
+             (radAttachedCompactByFileCount.Checked AndAlso strAttachFiles.Length > nudAttachedLimitCount.Value))
+        If blnCompact Then
+            strAttachFiles = {fstrCompactFiles(strAttachFiles)}
+            blnOverSizeAll = chkAttachedLimitSizeAll.Checked AndAlso flngGetFileSizeAll(strAttachFiles) > lngLimitSizeAll
+        End If
+
+        ' The attachments of each mail. Over the total limit, either the list alone is sent, or
+        ' the files are split over at most N mails within the limit; what does not fit is listed.
+        Dim lstMails As New List(Of String())
+        Dim blnListOnly As Boolean = blnOverSizeAll AndAlso Not radAttachedLimitOverSeparate.Checked
+        If Not blnOverSizeAll Then
+            lstMails.Add(strAttachFiles)
+        ElseIf blnListOnly Then
+            lstMails.Add(New String() {})
+        Else
+            Dim lstMailFiles As New List(Of String)
+            For Each strFile As String In strAttachFiles
+                If lstMailFiles.Count > 0 AndAlso flngGetFileSizeAll(lstMailFiles.ToArray) + New FileInfo(strFile).Length > lngLimitSizeAll Then
+                    lstMails.Add(lstMailFiles.ToArray)
+                    lstMailFiles = New List(Of String)
+                End If
+                If lstMails.Count < nudAttachedLimitOverSeparateCount.Value Then
+                    lstMailFiles.Add(strFile)
+                Else
+                    lstOmitFiles.Add(strFile)
+                End If
+            Next
+            If lstMailFiles.Count > 0 Then lstMails.Add(lstMailFiles.ToArray)
+        End If
+
+        Dim blnSent As Boolean = True
+        For Each strMailFiles As String() In lstMails
+            Dim blnAttached As Boolean = strMailFiles.Length > 0
+            ' A zip or the list alone stands for every file; a split mail lists its own files.
+            Dim strListFiles() As String = strMailFiles
+            If blnCompact OrElse Not blnAttached Then strListFiles = lstFiles.ToArray
+
+            Dim strText As String = fstrMakeMsgHeader(datRequest)
+            If strResult IsNot Nothing Then
+                strText &= strResult
+            Else
+                Dim strKeywords() As String = Nothing
+                If enmMailType = _MailType.SEARCH_FILES Then strKeywords = strItems
+                strText &= fstrMakeFileList(strDirs, strKeywords, enmMailType = _MailType.SEND_FILES, strListFiles, lstOmitFiles.ToArray, lstOmitFilesNE.ToArray, _
+                                            blnAttached, blnListOnly AndAlso chkAttachedLimitOverListCount.Checked, nudAttachedLimitOverListCount.Value)
+            End If
+            strText &= fstrMakeMsgFooter(txtSendSign.Text)
+
+            If fblnSendAndSaveMail(txtSmtpServer.Text, CInt(txtSmtpPort.Text), txtSendFrom.Text, strTo, txtSendTitle.Text, strText, strMailFiles, cmnMailSendDir & "\") Then
+                pOutputLog("返信しました。" & vbCrLf & "宛先：" & strTo & vbCrLf & "添付ファイル：" & strMailFiles.Length & " 個", cmnLogFilename, cmnLogLineCount, False)
+            Else
+                pOutputLog("返信できませんでした。" & vbCrLf & "宛先：" & strTo, cmnLogFilename, cmnLogLineCount, False)
+                blnSent = False
+            End If
+        Next
+
+        Return blnSent
 
     End Function
 

@@ -7,8 +7,9 @@ Public Module macroyalib_mail
                                  ByVal strSubject As String, ByVal strBody As String, ByVal strFiles() As String, ByVal blnEnableSsl As Boolean) As Boolean
         Try
             Using msg As New Net.Mail.MailMessage(strFrom, strTo, strSubject, strBody)
-                msg.SubjectEncoding = Text.Encoding.UTF8
-                msg.BodyEncoding = Text.Encoding.UTF8
+                ' UTF-8 without a byte order mark, which Mono would write into the body.
+                msg.SubjectEncoding = New Text.UTF8Encoding(False)
+                msg.BodyEncoding = New Text.UTF8Encoding(False)
                 If strFiles IsNot Nothing Then
                     For Each strFile As String In strFiles
                         msg.Attachments.Add(New Net.Mail.Attachment(strFile))
