@@ -690,7 +690,6 @@ Partial Public Class frmMain
     ''' <param name="lstv">表示するリストビュー</param>
     ''' <param name="strDir">メールアイテムのフォルダ</param>
     Private Sub pListViewAddMaiilItemFromFile(ByVal lstv As ListView, ByVal strDir As String)
-        lstv.BeginUpdate()
         lstv.Items.Clear()
         For Each strFile As String In IO.Directory.GetFiles(strDir, "*.txt").OrderBy(Function(strPath) strPath)
             ' The file name is "yyyyMMdd-HHmmss_" and the ID.
@@ -705,7 +704,6 @@ Partial Public Class frmMain
             lstvItem.SubItems.Add(fstrGetFileSize(strFile, _FileSizeUnit.Nothing, True, 1024)).Tag = strFile
             lstv.Items.Add(lstvItem)
         Next
-        lstv.EndUpdate()
     End Sub
 
     ''' <summary>

@@ -9,6 +9,7 @@ set -euo pipefail
 mkdir -p "$1"; dir=$(cd "$1" && pwd); shift
 if ! command -v postfix >/dev/null || ! command -v dovecot >/dev/null; then
   echo "postfix postfix/main_mailer_type select No configuration" | debconf-set-selections
+  apt-get update -q >/dev/null
   DEBIAN_FRONTEND=noninteractive apt-get install -y -q postfix dovecot-pop3d >/dev/null
 fi
 mkdir -p "$dir/postfix" "$dir/mail"

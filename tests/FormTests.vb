@@ -52,6 +52,23 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub ViewMenuAndClose_SavedToSettings()
+        Dim frm As FTMail.frmMain = NewForm()
+        frm.tsmiViewTopMost.PerformClick()
+        frm.tsmiViewNotifyIcon.PerformClick()
+        Assert.True(frm.TopMost)
+        Assert.False(frm.niStandard.Visible)
+        frm.Left = 123
+        frm.btnClose.PerformClick()
+        Assert.True(frm.IsDisposed)
+        With FTMail.My.MySettings.Default
+            Assert.True(.blnViewTopMost)
+            Assert.False(.blnViewNotifyIcon)
+            Assert.Equal(123, .intFormLeft)
+        End With
+    End Sub
+
+    <Fact>
     Public Sub Start_LicenceRefused_RunsFreeEdition()
         Using frm As FTMail.frmMain = NewForm()
             Assert.False(frm.chkAttachedCompact.Checked)

@@ -19,6 +19,10 @@ Public Class ReceiveTests
     <Fact>
     Public Sub SearchFiles_AnswerWithMatchingFile_FiledInBoxesAndLog()
         Using frm As FTMail.frmMain = NewMailForm("Report_2026.txt", "10", "report_old.csv", "10", "other.txt", "10")
+            Dim strLogDir As String = NewDir()
+            frm.chkSaveLog.Checked = True
+            frm.txtLogDir.Text = strLogDir
+            frm.btnApply.PerformClick()
             SendRequest("search_files", "REPORT" & vbCrLf & vbCrLf & ".txt")
             frm.tsbtnReceive.PerformClick()
 
@@ -29,6 +33,7 @@ Public Class ReceiveTests
             Assert.Equal("返信済", Assert.Single(frm.lstvReceiveBox.Items.Cast(Of ListViewItem)).Text)
             Assert.Equal(UserAddress, Assert.Single(frm.lstvSendBox.Items.Cast(Of ListViewItem)).SubItems(1).Text)
             Assert.Contains("返信しました。", frm.txtLog.Text)
+            Assert.Contains("返信しました。", File.ReadAllText(Path.Combine(strLogDir, Now.ToString("yyyyMMdd") & "_log.txt")))
             Assert.True(frm.tsbtnReceive.Enabled)
         End Using
     End Sub
