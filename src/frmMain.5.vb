@@ -551,7 +551,12 @@ Partial Public Class frmMain
             strStatus = "拒否"
             pOutputLog("設定をメールで送受信することは許可されていません。" & vbCrLf & "件名：" & strSubject, cmnLogFilename, cmnLogLineCount, False)
         Else
-            blnAnswered = fblnAnswerRequest(enmMailType, strFrom, strBody, datRequest)
+            ' A request that fails is filed and remembered like the others, so it is not tried again at every receive.
+            Try
+                blnAnswered = fblnAnswerRequest(enmMailType, strFrom, strBody, datRequest)
+            Catch ex As Exception
+                pOutputLog("要求を処理できませんでした。" & vbCrLf & ex.Message, cmnLogFilename, cmnLogLineCount, False)
+            End Try
             strStatus = If(blnAnswered, "返信済", "返信失敗")
         End If
 
