@@ -66,7 +66,7 @@ CONF
 postfix -c "$dir/postfix" stop >/dev/null 2>&1 || true
 postfix stop >/dev/null 2>&1 || true
 pkill -x dovecot 2>/dev/null || true
-sleep 1
+for _ in $(seq 50); do pgrep -x master >/dev/null || pgrep -x dovecot >/dev/null || break; sleep 0.2; done
 postfix -c "$dir/postfix" start >/dev/null 2>&1 </dev/null
 dovecot -c "$dir/dovecot.conf" >/dev/null 2>&1 </dev/null
 for port in 25 587 110; do
