@@ -67,11 +67,11 @@ Partial Public Class frmMain
             MessageBox.Show(strMessage, cmnSoftwareName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
-    Private Sub tsmiHelpActivation_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsmiHelpActivation.Click
-        Try
-            ' The activation result is checked only for lm_Error, and that case asks the user to
-            ' register. All other results pass silently.
-            If fenmActivation_lm(cmn_lm_path _
+    ''' <summary>
+    ''' ライセンスを確認し、その結果を返します。
+    ''' </summary>
+    Private Function fenmActivation() As _lmResult
+        Return fenmActivation_lm(cmn_lm_path _
                                  , cmn_lm_dev_id _
                                  , cmn_lm_sw_id _
                                  , cmn_lm_sw_name _
@@ -85,7 +85,13 @@ Partial Public Class frmMain
                                  , True _
                                  , True _
                                  , False _
-                                 ) = _lmResult.lm_Error Then
+                                 )
+    End Function
+    Private Sub tsmiHelpActivation_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsmiHelpActivation.Click
+        Try
+            ' The activation result is checked only for lm_Error, and that case asks the user to
+            ' register. All other results pass silently.
+            If fenmActivation() = _lmResult.lm_Error Then
 
                 Dim message As String = "ライセンス登録を行ってください。"
                 MessageBox.Show(message, cmnSoftwareName, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -633,8 +639,7 @@ Partial Public Class frmMain
         End With
 
         ' The licence is checked once at start. Unless it answers registered, the free edition runs.
-        cmn_lm_result = fenmActivation_lm(cmn_lm_path, cmn_lm_dev_id, cmn_lm_sw_id, cmn_lm_sw_name, cmn_lm_md5, _lmResult.lm_Unknown, _
-                                          cmn_lm_trial, cmn_lm_term, _lmResult_noRegist.noRegist_regist, False, False, True, True, False)
+        cmn_lm_result = fenmActivation()
         pRefreshSettings()
 
         cmnMailDir = My.Settings.strMailDir
