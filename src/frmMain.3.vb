@@ -11,7 +11,7 @@ Partial Public Class frmMain
 
     Private Sub tsmiToolOpenFolder_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsmiToolOpenFolder.Click
         Try
-            Process.Start(cmnMailDir)
+            pOpenWithShell(cmnMailDir)
         Catch ex As Exception
             Dim strMessage As String = ex.Message
             MessageBox.Show(strMessage, cmnSoftwareName, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -57,7 +57,17 @@ Partial Public Class frmMain
         End Try
     End Sub
     Private Sub tsmiHelpHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbtnHelp.Click, tsmiHelpHelp.Click
-        Process.Start(cmnSupportUrl)
+        pOpenWithShell(cmnSupportUrl)
+    End Sub
+    ''' <summary>
+    ''' URL またはフォルダを既定のプログラムで開きます。Unix では \ を / にして xdg-open に渡します。
+    ''' </summary>
+    Private Sub pOpenWithShell(ByVal strPath As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & strPath.Replace("\", "/") & """")
+        Else
+            Process.Start(strPath)
+        End If
     End Sub
     Private Sub tsmiHelpRegist_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiHelpRegist.Click
         Try

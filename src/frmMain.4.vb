@@ -537,7 +537,7 @@ Partial Public Class frmMain
         If IO.Directory.Exists(strLogDir) Then
             ' Opens the folder typed in the box, not the fallback folder pLogFilenameRefleshed may
             ' be using.
-            System.Diagnostics.Process.Start(txtLogDir.Text)
+            pOpenWithShell(txtLogDir.Text)
         Else
             Dim strMessage As String = "入力されているログファイル保存フォルダは存在しません。"
             MessageBox.Show(strMessage, cmnSoftwareName, MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -69,6 +69,25 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub HelpAndOpenMailFolder_HandedToDesktopOpener()
+        Dim strRecord As String = Path.Combine(NewDir(), "opened.txt")
+        Dim strScript As String = Path.Combine(NewDir(), "browser.sh")
+        File.WriteAllText(strScript, "echo ""$1"" >> " & strRecord & vbLf)
+        Environment.SetEnvironmentVariable("BROWSER", "sh " & strScript)
+        FTMail.My.MySettings.Default.Reset()    ' the default mail folder, whose path is built with a backslash
+        Using frm As FTMail.frmMain = NewForm(False)
+            frm.tsmiHelpHelp.PerformClick()
+            WaitFor(Function() File.Exists(strRecord))
+            frm.tsmiToolOpenFolder.PerformClick()
+            WaitFor(Function() File.ReadAllLines(strRecord).Length = 2)
+            Dim strMailDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Mail")
+            Assert.Equal({"http://support.example/manual/ftmail/", strMailDir}, File.ReadAllLines(strRecord))
+            Assert.True(frm.Visible)
+        End Using
+        Environment.SetEnvironmentVariable("BROWSER", Nothing)
+    End Sub
+
+    <Fact>
     Public Sub Start_LicenceRefused_RunsFreeEdition()
         Using frm As FTMail.frmMain = NewForm()
             Assert.False(frm.chkAttachedCompact.Checked)
