@@ -370,7 +370,9 @@ Partial Public Class frmMain
                             Return True
                         End If
                     Else
-                        If strMailAddress.Contains(strListItem) Then
+                        ' ドメインは、アドレスのドメインと一致するか、そのサブドメインであれば許可
+                        Dim strDomain As String = "." & strMailAddress.Substring(strMailAddress.LastIndexOf("@") + 1)
+                        If strDomain.EndsWith("." & strListItem.TrimStart("@"c, "."c)) Then
                             Return True
                         End If
                     End If

@@ -156,6 +156,8 @@ Public Class FormTests
             Assert.False(CallPrivate(frm, "fblnCheckMailAddress", True, "other@example.org", lst, False))
             Assert.True(CallPrivate(frm, "fblnCheckMailAddress", True, "anyone@Example.NET", lst, False))
             Assert.False(CallPrivate(frm, "fblnCheckMailAddress", True, "me@example.com", lst, False))
+            Assert.False(CallPrivate(frm, "fblnCheckMailAddress", True, "me@example.net.evil.test", lst, False))
+            Assert.False(CallPrivate(frm, "fblnCheckMailAddress", True, "me@notexample.net", lst, False))
             Assert.True(CallPrivate(frm, "fblnCheckMailAddress", False, "me@example.com", lst, False))
         End Using
     End Sub
