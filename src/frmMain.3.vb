@@ -476,8 +476,8 @@ Partial Public Class frmMain
         Select Case e.KeyCode
             Case Keys.Delete
                 ' The Delete key deletes immediately, without the OK/Cancel prompt that the
-                ' toolbar and menu commands show.
-                pDeleteListViewItem(lstv)
+                ' toolbar and menu commands show, but like them not while a run is busy.
+                If cmnBusy_Timer = False AndAlso cmnBusy_Mail = False Then pDeleteListViewItem(lstv)
         End Select
     End Sub
     Private Sub ListView_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstvReceiveBox.SelectedIndexChanged, lstvDeleteBox.SelectedIndexChanged, lstvSendBox.SelectedIndexChanged

@@ -126,6 +126,11 @@ Public Class FormTests
             frm.tsmiToolDeleteBox.PerformClick()
             Application.DoEvents()
             frm.lstvDeleteBox.Items(0).Selected = True
+            Dim fldBusy As Reflection.FieldInfo = GetType(FTMail.frmMain).GetField("cmnBusy_Mail", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            fldBusy.SetValue(frm, True)     ' a receive run pumps key presses while it writes the status bar
+            CallPrivate(frm, "ListView_KeyDown", frm.lstvDeleteBox, New KeyEventArgs(Keys.Delete))
+            Assert.Single(frm.lstvDeleteBox.Items)
+            fldBusy.SetValue(frm, False)
             CallPrivate(frm, "ListView_KeyDown", frm.lstvDeleteBox, New KeyEventArgs(Keys.Delete))
             Assert.Empty(frm.lstvDeleteBox.Items)
             Assert.False(File.Exists(Path.Combine(strMailDir, "Delete", strName)))
