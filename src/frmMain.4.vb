@@ -254,8 +254,10 @@ Partial Public Class frmMain
         For intIndex1 As Long = 0 To lst.Items.Count - 1
             For intIndex2 As Long = 0 To lst.Items.Count - 1
                 ' ListBoxの全アイテムを比較して、前方一致(包含)したらコレクションに追加してFor文脱出
+                ' 同じ値(大文字小文字を無視)が複数あるときは、最初の1つを残す
                 If intIndex1 <> intIndex2 _
-                    AndAlso lst.Items(CInt(intIndex1)).ToString.ToLower.Contains(lst.Items(CInt(intIndex2)).ToString.ToLower) Then
+                    AndAlso lst.Items(CInt(intIndex1)).ToString.ToLower.Contains(lst.Items(CInt(intIndex2)).ToString.ToLower) _
+                    AndAlso (intIndex1 > intIndex2 OrElse lst.Items(CInt(intIndex1)).ToString.ToLower <> lst.Items(CInt(intIndex2)).ToString.ToLower) Then
                     lst_index.Add(intIndex1)
                     Exit For
                 End If
@@ -270,11 +272,12 @@ Partial Public Class frmMain
         Next
         ' 削除対象のアイテムと対象アイテムを提示してリストから削除
         For intIndex As Long = lst_index.Count - 1 To 0 Step -1
-            ' Passing False skips the entry's own text, so this finds the other entry that caused
+            ' Passing False skips the entry's own text, so this finds the shorter entry that caused
             ' the mark. That entry still exists, because anything it contains is also contained in
-            ' the marked entry.
+            ' the marked entry. An entry marked only by an equal one gets the first, kept, equal entry.
             Dim strExistsItem As String = _
                 fstrOverlapListItem(lst, CStr(lst.Items(CInt(lst_index(CInt(intIndex))))), False)
+            If strExistsItem = "" Then strExistsItem = fstrOverlapListItem(lst, CStr(lst.Items(CInt(lst_index(CInt(intIndex))))), True)
             If blnShowMessage Then
                 Dim strMessage As String = _
                     lst.Items(CInt(lst_index(CInt(intIndex)))) & " は、" & vbCrLf & _

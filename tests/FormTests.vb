@@ -150,6 +150,10 @@ Public Class FormTests
             lst = NewList("C:\Data\Sub", "c:\data", "D:\Work", "C:\DATA\other")
             CallPrivate(frm, "pDeleteOverlap", lst, False)
             Assert.Equal({"c:\data", "D:\Work"}, lst.Items.Cast(Of String))
+
+            lst = NewList("C:\Data", "D:\Work", "c:\data")
+            CallPrivate(frm, "pDeleteOverlap", lst, False)
+            Assert.Equal({"C:\Data", "D:\Work"}, lst.Items.Cast(Of String))
         End Using
     End Sub
 
