@@ -346,7 +346,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub pLogFilenameRefleshed()
         Dim strLogDir As String = txtLogDir.Text
-        If Not strLogDir.EndsWith("\") Then strLogDir &= "\"
+        If strLogDir <> "" AndAlso Not strLogDir.EndsWith("\") Then strLogDir &= "\"
         Dim blnDefault As Boolean = False
         If chkSaveLog.Checked Then
             If Not IO.Directory.Exists(strLogDir) Then

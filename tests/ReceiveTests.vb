@@ -35,6 +35,15 @@ Public Class ReceiveTests
             Assert.Contains("返信しました。", frm.txtLog.Text)
             Assert.Contains("返信しました。", File.ReadAllText(Path.Combine(strLogDir, Now.ToString("yyyyMMdd") & "_log.txt")))
             Assert.True(frm.tsbtnReceive.Enabled)
+
+            ' With the folder box empty, the log goes to the default folder.
+            frm.txtLogDir.Text = ""
+            frm.btnApply.PerformClick()
+            Dim fiDefaultLog As New FileInfo(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Log", Now.ToString("yyyyMMdd") & "_log.txt"))
+            Dim lngBefore As Long = If(fiDefaultLog.Exists, fiDefaultLog.Length, 0)
+            frm.tsbtnReceive.PerformClick()
+            fiDefaultLog.Refresh()
+            Assert.True(fiDefaultLog.Exists AndAlso fiDefaultLog.Length > lngBefore)
         End Using
     End Sub
 
