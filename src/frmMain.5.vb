@@ -36,7 +36,7 @@ Partial Public Class frmMain
         Dim strMonth As String = fstrGetMonthName(dat.Month, False, _Capital.Small)
         Dim strText As String = ""
         strText &= fstrGetWeekDayName(dat, False, _Capital.Small) & ", "
-        strText &= dat.ToString("dd ") & strMonth & dat.ToString(" yyyy HH:mm:ss ") & "+900"
+        strText &= dat.ToString("dd ") & strMonth & dat.ToString(" yyyy HH:mm:ss ") & "+0900"
 
         Return strText
 
@@ -74,7 +74,7 @@ Partial Public Class frmMain
             strText &= vbCrLf
             strText &= "-----Original Message-----" & vbCrLf
             strText &= "From: " & strFrom & vbCrLf
-            strText &= "Sent: Thursday, February 03, 2011 8:48 PM" & vbCrLf
+            strText &= "Sent: " & dat.ToString("dddd, MMMM dd, yyyy h:mm tt", Globalization.CultureInfo.InvariantCulture) & vbCrLf
             strText &= "To: " & strTo & vbCrLf
             strText &= "Subject: " & strSubject & vbCrLf
             strText &= vbCrLf
