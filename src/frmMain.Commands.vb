@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Xml.XPath
-Imports System.Security.Cryptography
 Imports Ionic.Zip
 Imports macroya
 Imports macroya.macroyalib_lm

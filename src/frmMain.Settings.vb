@@ -1,6 +1,5 @@
 Imports macroya.macroyalib
 Imports macroya.macroyalib_io
-Imports macroya.macroyalib_net
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
