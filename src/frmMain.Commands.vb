@@ -277,7 +277,7 @@ Partial Public Class frmMain
                 ' plus the ID taken from the date column's Tag. The prefix is always 16
                 ' characters, so an ID of "abc" gives a 19-character base name.
                 Dim strBaseName As String = datReceiveDate.ToString("yyyyMMdd-HHmmss_") & strID
-                Dim strExLogFileName As String = strBaseName & ".txt"
+                Dim strItemFileName As String = strBaseName & ".txt"
                 Dim blnMove As Boolean = False
 
                 Try
@@ -301,13 +301,13 @@ Partial Public Class frmMain
                         pOutputLog(strMessage, cmnLogFilename, cmnLogLineCount, False)
                         My.Computer.FileSystem.DeleteDirectory(strPathTo & strBaseName, FileIO.DeleteDirectoryOption.DeleteAllContents)
 
-                    ElseIf File.Exists(strPathTo & strExLogFileName) Then
+                    ElseIf File.Exists(strPathTo & strItemFileName) Then
                         If cmnBusy_Timer = False Then
                             MessageBox.Show(strMessage, cmnSoftwareName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         End If
                         strMessage = strMessage.Replace(vbCrLf & vbCrLf, vbCrLf)
                         pOutputLog(strMessage, cmnLogFilename, cmnLogLineCount, False)
-                        My.Computer.FileSystem.DeleteFile(strPathTo & strExLogFileName)
+                        My.Computer.FileSystem.DeleteFile(strPathTo & strItemFileName)
                     End If
 
                     ' The folder form takes precedence over the .txt form. If neither exists,
@@ -316,8 +316,8 @@ Partial Public Class frmMain
                     If Directory.Exists(strPathFrom & strBaseName) Then
                         Directory.Move(strPathFrom & strBaseName, strPathTo & strBaseName)
 
-                    ElseIf File.Exists(strPathFrom & strExLogFileName) Then
-                        File.Move(strPathFrom & strExLogFileName, strPathTo & strExLogFileName)
+                    ElseIf File.Exists(strPathFrom & strItemFileName) Then
+                        File.Move(strPathFrom & strItemFileName, strPathTo & strItemFileName)
 
                     End If
 
@@ -378,16 +378,16 @@ Partial Public Class frmMain
             For I As Integer = intIndexs.Length - 1 To 0 Step -1
                 Dim datReceiveDate As Date = .Items(intIndexs(I)).SubItems(3).Text
                 Dim strID As String = .Items(intIndexs(I)).SubItems(3).Tag
-                Dim strExLogFileName As String = .Items(intIndexs(I)).SubItems(4).Tag
-                Dim infFileInfo As New FileInfo(strExLogFileName)
+                Dim strItemFilePath As String = .Items(intIndexs(I)).SubItems(4).Tag
+                Dim infFileInfo As New FileInfo(strItemFilePath)
                 ' The base name is the file name in SubItems(4).Tag with its extension removed, so
                 ' "X.txt" gives "X". That name is then tried as a folder in the box directory.
                 Dim strBaseName As String = Mid(infFileInfo.Name, 1, infFileInfo.Name.Length - infFileInfo.Extension.Length)
 
                 If Directory.Exists(strPath & strBaseName) Then
                     Directory.Delete(strPath & strBaseName, True)
-                ElseIf File.Exists(strExLogFileName) Then
-                    File.Delete(strExLogFileName)
+                ElseIf File.Exists(strItemFilePath) Then
+                    File.Delete(strItemFilePath)
                 End If
                 ' The row is removed even when neither a folder nor a file was found.
                 .Items.RemoveAt(intIndexs(I))

@@ -87,8 +87,8 @@ Partial Public Class frmMain
             Try
 
                 Dim strFilename As String = strSaveDir & dat.ToString("yyyyMMdd-HHmmss_") & strMailId & ".txt"
-                Using sr As StreamWriter = New StreamWriter(strFilename, False, enc)
-                    sr.WriteLine(strText)
+                Using sw As StreamWriter = New StreamWriter(strFilename, False, enc)
+                    sw.WriteLine(strText)
                 End Using
 
                 pListViewAddMaiilItemFromFile(lstvSendBox, strSaveDir)
@@ -293,16 +293,16 @@ Partial Public Class frmMain
 
     Private Function fstrGetSearchDirs(ByVal lst As ListBox) As String()
 
-        Dim il As New ArrayList
+        Dim lstDirs As New ArrayList
 
         For Index As Long = 0 To lst.Items.Count - 1 Step 1
             Dim strDir As String = CStr(lst.Items(CInt(Index)))
             If IO.Directory.Exists(strDir) Then
-                il.Add(strDir)
+                lstDirs.Add(strDir)
             End If
         Next Index
 
-        Return CType(il.ToArray(GetType(String)), String())
+        Return CType(lstDirs.ToArray(GetType(String)), String())
 
     End Function
 

@@ -500,8 +500,8 @@ Partial Public Class frmMain
 #Region "   終了時にパスワードを要求   "
 
     Private Sub chkAbortPassword_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkAbortPassword.CheckedChanged
-        Dim chkAbortPassword As CheckBox = CType(sender, CheckBox)
-        pnlAbortPassword.Enabled = chkAbortPassword.Checked
+        Dim chk As CheckBox = CType(sender, CheckBox)
+        pnlAbortPassword.Enabled = chk.Checked
     End Sub
 
 #End Region
@@ -509,11 +509,11 @@ Partial Public Class frmMain
 #Region "   ログ保存処理   "
 
     Private Sub chkSaveLog_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkSaveLog.CheckedChanged
-        Dim chkSaveLog As CheckBox = CType(sender, CheckBox)
-        pnlSaveLog.Enabled = chkSaveLog.Checked
+        Dim chk As CheckBox = CType(sender, CheckBox)
+        pnlSaveLog.Enabled = chk.Checked
     End Sub
 
-    Private Sub btnRefLogFile_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRefLogDir.Click
+    Private Sub btnRefLogDir_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRefLogDir.Click
         Dim fmbDialog As New FolderBrowserDialog
         With fmbDialog
             .Description = "ログファイルを保存するフォルダを選択してください。"
