@@ -250,13 +250,13 @@ Partial Public Class frmMain
     Private Sub pDeleteOverlap(ByVal lst As ListBox, ByVal blnShowMessage As Boolean)
         ' 削除すべきアイテムのコレクションを作成
         Dim lst_index As New ArrayList
-        For intIndex1 As Long = 0 To lst.Items.Count - 1
-            For intIndex2 As Long = 0 To lst.Items.Count - 1
+        For intIndex1 As Integer = 0 To lst.Items.Count - 1
+            For intIndex2 As Integer = 0 To lst.Items.Count - 1
                 ' ListBoxの全アイテムを比較して、前方一致(包含)したらコレクションに追加してFor文脱出
                 ' 同じ値(大文字小文字を無視)が複数あるときは、最初の1つを残す
                 If intIndex1 <> intIndex2 _
-                    AndAlso lst.Items(CInt(intIndex1)).ToString.ToLower.Contains(lst.Items(CInt(intIndex2)).ToString.ToLower) _
-                    AndAlso (intIndex1 > intIndex2 OrElse lst.Items(CInt(intIndex1)).ToString.ToLower <> lst.Items(CInt(intIndex2)).ToString.ToLower) Then
+                    AndAlso lst.Items(intIndex1).ToString.ToLower.Contains(lst.Items(intIndex2).ToString.ToLower) _
+                    AndAlso (intIndex1 > intIndex2 OrElse lst.Items(intIndex1).ToString.ToLower <> lst.Items(intIndex2).ToString.ToLower) Then
                     lst_index.Add(intIndex1)
                     Exit For
                 End If
@@ -264,26 +264,26 @@ Partial Public Class frmMain
         Next
         ' 前方一致(包含)して重複しているので、後ろに重複している行を削除
         lst_index.Sort()
-        For intIndex1 As Long = lst_index.Count - 1 To 1 Step -1
-            If lst_index(CInt(intIndex1)) = lst_index(CInt(intIndex1 - 1)) Then
-                lst_index.RemoveAt(CInt(intIndex1))
+        For intIndex1 As Integer = lst_index.Count - 1 To 1 Step -1
+            If lst_index(intIndex1) = lst_index(intIndex1 - 1) Then
+                lst_index.RemoveAt(intIndex1)
             End If
         Next
         ' 削除対象のアイテムと対象アイテムを提示してリストから削除
-        For intIndex As Long = lst_index.Count - 1 To 0 Step -1
+        For intIndex As Integer = lst_index.Count - 1 To 0 Step -1
             ' Passing False skips the entry's own text, so this finds the shorter entry that caused
             ' the mark. That entry still exists, because anything it contains is also contained in
             ' the marked entry. An entry marked only by an equal one gets the first, kept, equal entry.
             Dim strExistsItem As String = _
-                fstrOverlapListItem(lst, CStr(lst.Items(CInt(lst_index(CInt(intIndex))))), False)
-            If strExistsItem = "" Then strExistsItem = fstrOverlapListItem(lst, CStr(lst.Items(CInt(lst_index(CInt(intIndex))))), True)
+                fstrOverlapListItem(lst, CStr(lst.Items(CInt(lst_index(intIndex)))), False)
+            If strExistsItem = "" Then strExistsItem = fstrOverlapListItem(lst, CStr(lst.Items(CInt(lst_index(intIndex)))), True)
             If blnShowMessage Then
                 Dim strMessage As String = _
-                    lst.Items(CInt(lst_index(CInt(intIndex)))) & " は、" & vbCrLf & _
+                    lst.Items(CInt(lst_index(intIndex))) & " は、" & vbCrLf & _
                     strExistsItem & vbCrLf & "があるので削除されます。"
                 MessageBox.Show(strMessage, cmnSoftwareName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
-            lst.Items.RemoveAt(CInt(lst_index(CInt(intIndex))))
+            lst.Items.RemoveAt(CInt(lst_index(intIndex)))
         Next
     End Sub
 
@@ -304,16 +304,16 @@ Partial Public Class frmMain
         ' candidate-contains-entry is tested. The reverse case, an entry that contains the
         ' candidate, is left to pDeleteOverlap.
         strText = strText.ToLower
-        For intIndex1 As Long = 0 To lst.Items.Count - 1
+        For intIndex1 As Integer = 0 To lst.Items.Count - 1
             ' チェックするデータ
-            Dim strItem As String = lst.Items(CInt(intIndex1)).ToString.ToLower
+            Dim strItem As String = lst.Items(intIndex1).ToString.ToLower
             Dim blnOmited As Boolean = False
             ' 除外データにカレントアイテムが含まれているかをチェック
             If strOmitValues IsNot Nothing Then
-                For intIndex2 As Long = 0 To strOmitValues.Length - 1
+                For intIndex2 As Integer = 0 To strOmitValues.Length - 1
                     ' Exclusion is by value, case-insensitive, so every entry with the same text
                     ' as an omitted value is skipped, not just one position.
-                    If strItem = strOmitValues(CInt(intIndex2)).ToLower Then
+                    If strItem = strOmitValues(intIndex2).ToLower Then
                         blnOmited = True
                         Exit For
                     End If
@@ -325,10 +325,10 @@ Partial Public Class frmMain
                 ' goes on, so only a strictly shorter contained entry is returned.
                 If strText.Contains(strItem) Then
                     ' 入力によって同じアイテムは響かせてよい場合の処理
-                    If blnSameItemEnabled Then Return lst.Items(CInt(intIndex1)).ToString
+                    If blnSameItemEnabled Then Return lst.Items(intIndex1).ToString
                     ' 入力値によって同じアイテムが存在する場合は、まだ存在していることを知らせる
                     If strText <> strItem Then
-                        Return lst.Items(CInt(intIndex1)).ToString
+                        Return lst.Items(intIndex1).ToString
                     End If
                 End If
             End If
