@@ -12,8 +12,7 @@ Partial Public Class frmMain
         Try
             pOpenWithShell(cmnMailDir)
         Catch ex As Exception
-            Dim strMessage As String = ex.Message
-            MessageBox.Show(strMessage, cmnSoftwareName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, cmnSoftwareName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -51,8 +50,7 @@ Partial Public Class frmMain
                     End Select
             End Select
         Catch ex As Exception
-            Dim strMessage As String = ex.Message
-            MessageBox.Show(strMessage, cmnSoftwareName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, cmnSoftwareName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Private Sub tsmiHelpHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbtnHelp.Click, tsmiHelpHelp.Click
@@ -376,8 +374,6 @@ Partial Public Class frmMain
         With lstv
             ' 下から削除
             For I As Integer = intIndexs.Length - 1 To 0 Step -1
-                Dim datReceiveDate As Date = .Items(intIndexs(I)).SubItems(3).Text
-                Dim strID As String = .Items(intIndexs(I)).SubItems(3).Tag
                 Dim strItemFilePath As String = .Items(intIndexs(I)).SubItems(4).Tag
                 Dim infFileInfo As New FileInfo(strItemFilePath)
                 ' The base name is the file name in SubItems(4).Tag with its extension removed, so

@@ -32,7 +32,6 @@ Partial Public Class frmMain
 
     Private Function fstrGetDateFormat(ByVal dat As DateTime) As String
 
-        Dim intWeekDay As Integer = Weekday(dat, FirstDayOfWeek.Sunday)
         Dim strMonth As String = fstrGetMonthName(dat.Month, False, _Capital.Small)
         Dim strText As String = ""
         strText &= fstrGetWeekDayName(dat, False, _Capital.Small) & ", "
@@ -57,18 +56,16 @@ Partial Public Class frmMain
 
         If blnSent Then
 
-            Dim enc As Encoding = System.Text.Encoding.UTF8
             Dim intMailSize As Integer = CInt(flngGetFileSizeAll(strAttachFiles) + LenB(strBody, 932))
             Dim dat As DateTime = Now
 
             Dim strMailId As String = fstrMakeMailId(strFrom, strSubject, intMailSize, dat)
-            Dim strComputerName As String = Environment.MachineName
             Dim strText As String = ""
             strText &= "Mail-Id: " & strMailId & vbCrLf
             strText &= "From: <" & strTo & ">" & vbCrLf
             strText &= "Subject: " & strSubject & vbCrLf
             strText &= "Date: " & fstrGetDateFormat(dat) & vbCrLf
-            strText &= "Message-ID: <" & strMailId.ToUpper & "@" & strComputerName & ">" & vbCrLf
+            strText &= "Message-ID: <" & strMailId.ToUpper & "@" & Environment.MachineName & ">" & vbCrLf
             strText &= vbCrLf
             strText &= vbCrLf
             strText &= vbCrLf
@@ -87,7 +84,7 @@ Partial Public Class frmMain
             Try
 
                 Dim strFilename As String = strSaveDir & dat.ToString("yyyyMMdd-HHmmss_") & strMailId & ".txt"
-                Using sw As StreamWriter = New StreamWriter(strFilename, False, enc)
+                Using sw As StreamWriter = New StreamWriter(strFilename, False, Encoding.UTF8)
                     sw.WriteLine(strText)
                 End Using
 
