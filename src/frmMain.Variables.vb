@@ -57,6 +57,4 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    'Windows フォーム デザイナーで必要です。
-
 End Class

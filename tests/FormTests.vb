@@ -1,4 +1,4 @@
-' Jobs of the main form without mail: start, settings, mail boxes, and the rules of the lists.
+' The main form without mail: start, settings, mail boxes, and the rules of the lists.
 Public Class FormTests
 
     <Fact>

@@ -1,4 +1,4 @@
-' Jobs of receiving and answering the requests, against the local mail server (tests/run starts it).
+' Receiving and answering the requests, against the local mail server (tests/run starts it).
 Public Class ReceiveTests
 
     Private Function NewMailForm(ParamArray strFiles() As String) As FTMail.frmMain
